@@ -46,7 +46,7 @@ Public Class Form1
     End Sub
 
     Public Sub SendMidiMessageLong(ByVal hMidi As Integer, ByVal bArr() As Byte)
-
+        Call MidiOutLongMsgSend(New IntPtr(hMidi), bArr)
     End Sub
 
 
