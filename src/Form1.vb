@@ -71,37 +71,40 @@ Public Class Form1
         Dim EndFlag As Integer = 0
 
         FileOpen(1, S_FirmwareFileName, OpenMode.Binary)
+        Try
 
-        For i = 0 To 1000000
+            For i = 0 To Math.Min(1000000, LOF(1) - 1)
 
-            FileGet(1, Tmp_Data)
-            FirmwareBuffer(Line, ColumnCnt) = Tmp_Data
+                FileGet(1, Tmp_Data)
+                FirmwareBuffer(Line, ColumnCnt) = Tmp_Data
 
-            ' Marks the end of a message. Reading stops after the first message that has &H30 at
-            ' byte 13 and &H31 at byte 14; that message is still stored and counted.
-            If Tmp_Data = 247 Then
-                If FirmwareBuffer(Line, 13) = &H30 And FirmwareBuffer(Line, 14) = &H31 Then
-                    EndFlag = 1
+                ' Marks the end of a message. Reading stops after the first message that has &H30 at
+                ' byte 13 and &H31 at byte 14; that message is still stored and counted.
+                If Tmp_Data = 247 Then
+                    If FirmwareBuffer(Line, 13) = &H30 And FirmwareBuffer(Line, 14) = &H31 Then
+                        EndFlag = 1
+                    End If
+
+                    ' Stores the index of the 0xF7 byte, not the length. A 20-byte message stores 19.
+                    FirmwareRow(Line) = ColumnCnt
+                    Line = Line + 1
+                    ColumnCnt = 0
+                Else
+                    ColumnCnt = ColumnCnt + 1
                 End If
 
-                ' Stores the index of the 0xF7 byte, not the length. A 20-byte message stores 19.
-                FirmwareRow(Line) = ColumnCnt
-                Line = Line + 1
-                ColumnCnt = 0
-            Else
-                ColumnCnt = ColumnCnt + 1
-            End If
+                If EndFlag = 1 Then
+                    Exit For
+                End If
 
-            If EndFlag = 1 Then
-                Exit For
-            End If
+            Next i
 
-        Next i
-
-        ' FirmwareLine is the index of the last message, so the sender loops from 0 through
-        ' FirmwareLine inclusive.
-        FirmwareLine = Line - 1
-        FileClose(1)
+            ' FirmwareLine is the index of the last message, so the sender loops from 0 through
+            ' FirmwareLine inclusive.
+            FirmwareLine = Line - 1
+        Finally
+            FileClose(1)
+        End Try
 
     End Sub
 
@@ -252,7 +255,7 @@ Public Class Form1
             ' Multiplying by 101 lets the bar reach 100 before the last message. With FirmwareLine
             ' = 200 and MidiOutCnt = 199, this gives 100; at 200 it gives 101, which is clamped
             ' below.
-            Percent_Val = (MidiOutCnt * 101) \ (FirmwareLine)
+            Percent_Val = (MidiOutCnt * 101) \ Math.Max(FirmwareLine, 1)
 
             If Percent_Val >= 100 Then
                 Percent_Val = 100

@@ -29,8 +29,8 @@ Public Class FirmwareLoaderTests
     ' Three messages, the end message "01", then one more that must be neither read nor sent.
     Private Shared ReadOnly Sent As Byte() = Message("02", 10).Concat(Message("02", 11)).Concat(Message("02", 12)).Concat(Message("01", 13)).ToArray()
 
-    Private Sub LoadFirmware()
-        File.WriteAllBytes(FirmwareFile, Sent.Concat(Message("02", 14)).ToArray())
+    Private Sub LoadFirmware(ByVal Firmware As Byte())
+        File.WriteAllBytes(FirmwareFile, Firmware.Concat(Message("02", 14)).ToArray())
         Loader.Search_Btn.PerformClick()
         Loader.MOUTComboBox.SelectedIndex = 1
         ' What OPEN does once its file dialog returns the file.
@@ -95,10 +95,19 @@ Public Class FirmwareLoaderTests
         Assert.Equal({17, 17, 17, 17}, FirmwareRow.Take(4))
         Assert.Equal(Message("02", 11), Enumerable.Range(0, 18).Select(Function(i) FirmwareBuffer(1, i)))
         Assert.Equal(Message("01", 13), Enumerable.Range(0, 18).Select(Function(i) FirmwareBuffer(3, i)))
+
+        ' A file without the end message is read up to its last byte.
+        File.WriteAllBytes(FirmwareFile, Sent.Take(54).ToArray())
+        Loader.ArrangeFirmware(FirmwareFile)
+        Assert.Equal(2, FirmwareLine)
     End Sub
 
-    <Fact>
-    Public Sub UpdateSendsEveryMessageInOrder()
+    ' The last Messages messages of Sent; a single message leaves FirmwareLine at 0.
+    <Theory>
+    <InlineData(4)>
+    <InlineData(1)>
+    Public Sub UpdateSendsEveryMessageInOrder(ByVal Messages As Integer)
+        Dim Firmware As Byte() = Sent.Skip((4 - Messages) * 18).ToArray()
         Dim Dialogs As Integer = 0
         Dim Closer As New Timer With {.Interval = 50}
         AddHandler Closer.Tick, Sub()
@@ -107,14 +116,14 @@ Public Class FirmwareLoaderTests
                                         Dialog.Close()
                                     Next
                                 End Sub
-        LoadFirmware()
+        LoadFirmware(Firmware)
 
         Closer.Start()
         Loader.Update_Btn.PerformClick()
         PumpUntil(Function() Loader.Update_Btn.Enabled)
         Closer.Dispose()
 
-        Assert.Equal(Sent, File.ReadAllBytes(SentFile))
+        Assert.Equal(Firmware, File.ReadAllBytes(SentFile))
         Assert.Equal(1, Dialogs)
         Assert.Equal(0, Loader.ProgressBar1.Value)
         Assert.False(Loader.Cancel_Btn.Enabled)
@@ -122,7 +131,7 @@ Public Class FirmwareLoaderTests
 
     <Fact>
     Public Sub CancelStopsTheTransferAndResets()
-        LoadFirmware()
+        LoadFirmware(Sent)
 
         Loader.Update_Btn.PerformClick()
         PumpUntil(Function() MidiOutCnt = 2)
