@@ -226,8 +226,8 @@ Public Class Form1
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-        Dim Tmp_MSG As Integer
-        Dim DummyMesTmp() As Byte
+        Dim LastByteIndex As Integer
+        Dim MessageBytes() As Byte
         Dim Tmp_I As Integer = 0
 
         Label2.Visible = True
@@ -264,18 +264,18 @@ Public Class Form1
             ProgressBar1.Value = Percent_Val
             Label2.Text = Percent_Val & " %"
 
-            Tmp_MSG = FirmwareRow(MidiOutCnt)
-            ' ReDim with the upper bound Tmp_MSG gives Tmp_MSG + 1 bytes, so the closing 0xF7 is
-            ' included.
-            ReDim DummyMesTmp(Tmp_MSG)
+            LastByteIndex = FirmwareRow(MidiOutCnt)
+            ' ReDim with the upper bound LastByteIndex gives LastByteIndex + 1 bytes, so the closing
+            ' 0xF7 is included.
+            ReDim MessageBytes(LastByteIndex)
 
-            For Tmp_I = 0 To Tmp_MSG
+            For Tmp_I = 0 To LastByteIndex
 
-                DummyMesTmp(Tmp_I) = FirmwareBuffer(MidiOutCnt, Tmp_I)
+                MessageBytes(Tmp_I) = FirmwareBuffer(MidiOutCnt, Tmp_I)
 
             Next
 
-            Call MidiWriteEx(DummyMesTmp)
+            Call MidiWriteEx(MessageBytes)
 
             MidiOutCnt = MidiOutCnt + 1
 
